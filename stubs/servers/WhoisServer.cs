@@ -1,0 +1,122 @@
+// Stand-in for the internet's whois servers (IANA, the registries, the registrars and ARIN), on TCP
+// port 43 of this machine. It answers from whois.data. Every name resolves to this machine (stubs/
+// start.sh): registrars' names to 127.0.0.2, where the registrar's contact details are given; all
+// others to 127.0.0.1, where a TLD label gets IANA's answer, an IPv4 address its network and a
+// domain the registry's record.
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Net;
+using System.Net.Sockets;
+using System.Text;
+using System.Threading;
+
+namespace StandIns
+{
+    static class WhoisServer
+    {
+        static readonly IPAddress RegistrarAddress = IPAddress.Parse("127.0.0.2");
+        static List<string[]> records;
+
+        public static void Start(string dataFile)
+        {
+            records = File.ReadAllLines(dataFile)
+                .Where(line => line.Length > 0 && !line.StartsWith("#"))
+                .Select(line => line.Split('|')).ToList();
+            TcpListener listener = new TcpListener(IPAddress.Any, 43);
+            listener.Start();
+            new Thread(() =>
+            {
+                while (true)
+                {
+                    TcpClient client = listener.AcceptTcpClient();
+                    ThreadPool.QueueUserWorkItem(_ => Serve(client));
+                }
+            }).Start();
+        }
+
+        static void Serve(TcpClient client)
+        {
+            using (client)
+            {
+                NetworkStream stream = client.GetStream();
+                string query = new StreamReader(stream, Encoding.ASCII).ReadLine() ?? "";
+                IPAddress local = ((IPEndPoint)client.Client.LocalEndPoint).Address;
+                byte[] reply = Encoding.ASCII.GetBytes(Answer(query.Trim(), local.Equals(RegistrarAddress)));
+                stream.Write(reply, 0, reply.Length);
+            }
+        }
+
+        public static string Answer(string query, bool registrar)
+        {
+            string name = query.ToLowerInvariant();
+            IPAddress address;
+            if (registrar)
+                return RegistrarAnswer(name);
+            if (!name.Contains("."))
+                return IanaAnswer(name);
+            if (IPAddress.TryParse(name, out address) && address.AddressFamily == AddressFamily.InterNetwork)
+                return NetworkAnswer(address);
+            return RegistryAnswer(name);
+        }
+
+        static string[] Find(string kind, string key)
+        {
+            return records.FirstOrDefault(r => r[0] == kind && r[1] == key);
+        }
+
+        static string IanaAnswer(string label)
+        {
+            string[] tld = Find("tld", label);
+            if (tld == null)
+                return "% IANA WHOIS server\r\n\r\n% This query returned 0 objects.\r\n";
+            return "% IANA WHOIS server\r\n\r\n" +
+                   "domain:       " + label.ToUpperInvariant() + "\r\n\r\n" +
+                   "whois:        " + tld[2] + "\r\n\r\n" +
+                   "status:       ACTIVE\r\n";
+        }
+
+        static string RegistryAnswer(string name)
+        {
+            string[] domain = Find("domain", name);
+            string header = "Whois Server Version 2.0\r\n\r\n";
+            if (domain == null)
+                return header + "No match for \"" + name.ToUpperInvariant() + "\".\r\n";
+            return header +
+                   "   Domain Name: " + name.ToUpperInvariant() + "\r\n" +
+                   "   Registrar: " + domain[2] + "\r\n" +
+                   "   Whois Server: " + domain[3] + "\r\n" +
+                   "   Status: ok\r\n";
+        }
+
+        static string RegistrarAnswer(string name)
+        {
+            string[] domain = Find("domain", name);
+            if (domain == null)
+                return "No match for \"" + name.ToUpperInvariant() + "\".\r\n";
+            return "Domain Name: " + name.ToUpperInvariant() + "\r\n" +
+                   "Registrar: " + domain[2] + "\r\n" +
+                   "Registrant Name: " + domain[4] + "\r\n" +
+                   "Registrant Email: " + domain[5] + "\r\n" +
+                   "Admin Email: " + domain[5] + "\r\n";
+        }
+
+        static string NetworkAnswer(IPAddress address)
+        {
+            string[] network = records.FirstOrDefault(r => r[0] == "network" &&
+                ToNumber(IPAddress.Parse(r[1])) <= ToNumber(address) && ToNumber(address) <= ToNumber(IPAddress.Parse(r[2])));
+            if (network == null)
+                return "No match found for " + address + ".\r\n";
+            return "NetRange:       " + network[1] + " - " + network[2] + "\r\n" +
+                   "NetName:        " + network[3] + "\r\n" +
+                   "OrgName:        " + network[4] + "\r\n";
+        }
+
+        static uint ToNumber(IPAddress address)
+        {
+            byte[] b = address.GetAddressBytes();
+            return (uint)(b[0] << 24 | b[1] << 16 | b[2] << 8 | b[3]);
+        }
+    }
+}

@@ -1,0 +1,36 @@
+#!/usr/bin/env bash
+# Readies this machine for the programs and their tests, then runs the command given to it:
+# adds once the /etc/hosts lines that point the servers' names at the stand-ins, builds the solution
+# and the kernel32 stand-in, starts Xvfb (when there is no display) and the stand-in servers (when
+# port 43 does not answer), and runs "$@" with the browser engine stand-in in reach of Mono.
+# Example: bash stubs/start.sh mono src/whois/bin/Debug/net48/whois.exe
+set -e
+root=$(cd "$(dirname "$0")/.." && pwd)
+
+if ! grep -q "whois stand-ins" /etc/hosts; then
+    cat >> /etc/hosts <<'HOSTS'
+# whois stand-ins (stubs/start.sh)
+127.0.0.1 whois.iana.org whois.arin.net whois.crsnic.net whois.verisign-grs.com whois.pir.org www.updates.example
+127.0.0.2 whois.registrar.example
+HOSTS
+fi
+
+dotnet build "$root/whois.slnx" -nologo -v q
+for folder in "$root"/src/whois_cli/bin/Debug/net48 "$root"/tests/*/bin/Debug/net48; do
+    [ -d "$folder" ] && gcc -shared -fPIC -o "$folder/libkernel32.so" "$root/stubs/kernel32.c"
+done
+
+if [ -z "$DISPLAY" ]; then
+    export DISPLAY=:99
+    pgrep -x Xvfb > /dev/null || { Xvfb :99 -screen 0 1280x1024x24 > /dev/null 2>&1 & }
+fi
+
+if ! (exec 3<> /dev/tcp/127.0.0.1/43) 2> /dev/null; then
+    nohup mono "$root/stubs/servers/bin/Debug/net48/stand-in-servers.exe" > /tmp/stand-in-servers.log 2>&1 &
+    for i in $(seq 50); do (exec 3<> /dev/tcp/127.0.0.1/43) 2> /dev/null && break; sleep 0.2; done
+fi
+
+# Mono's own terminal driver reads keys itself, raw and echoed, over the mode that whois_cli sets
+# through the kernel32 stand-in; with TERM=dumb Mono reads standard input as the terminal gives it.
+export TERM=dumb MONO_BROWSER_ENGINE=webkit MONO_PATH="$root/stubs/mono-webkit/bin/Debug/net48"
+"$@"
