@@ -10,19 +10,21 @@ root=$(cd "$(dirname "$0")/.." && pwd)
 if ! grep -q "whois stand-ins" /etc/hosts; then
     cat >> /etc/hosts <<'HOSTS'
 # whois stand-ins (stubs/start.sh)
-127.0.0.1 whois.iana.org whois.arin.net whois.crsnic.net whois.verisign-grs.com whois.pir.org www.updates.example
+127.0.0.1 whois.arin.net whois.crsnic.net whois.verisign-grs.com whois.pir.org www.updates.example
 127.0.0.2 whois.registrar.example
+127.0.0.3 whois.iana.org
 HOSTS
 fi
 
 dotnet build "$root/whois.slnx" -nologo -v q
-for folder in "$root"/src/whois_cli/bin/Debug/net48 "$root"/tests/*/bin/Debug/net48; do
-    [ -d "$folder" ] && gcc -shared -fPIC -o "$folder/libkernel32.so" "$root/stubs/kernel32.c"
-done
+gcc -shared -fPIC -o "$root/src/whois_cli/bin/Debug/net48/libkernel32.so" "$root/stubs/kernel32.c"
 
 if [ -z "$DISPLAY" ]; then
     export DISPLAY=:99
-    pgrep -x Xvfb > /dev/null || { Xvfb :99 -screen 0 1280x1024x24 > /dev/null 2>&1 & }
+    if [ ! -e /tmp/.X11-unix/X99 ]; then
+        Xvfb :99 -screen 0 1280x1024x24 > /dev/null 2>&1 &
+        for i in $(seq 50); do [ -e /tmp/.X11-unix/X99 ] && break; sleep 0.2; done
+    fi
 fi
 
 if ! (exec 3<> /dev/tcp/127.0.0.1/43) 2> /dev/null; then

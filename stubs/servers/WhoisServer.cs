@@ -1,8 +1,8 @@
 // Stand-in for the internet's whois servers (IANA, the registries, the registrars and ARIN), on TCP
 // port 43 of this machine. It answers from whois.data. Every name resolves to this machine (stubs/
-// start.sh): registrars' names to 127.0.0.2, where the registrar's contact details are given; all
-// others to 127.0.0.1, where a TLD label gets IANA's answer, an IPv4 address its network and a
-// domain the registry's record.
+// start.sh), and the address a query comes to tells the server asked: on 127.0.0.3 IANA answers for
+// a TLD label, on 127.0.0.2 a registrar gives a domain's contact details, and on 127.0.0.1 a
+// registry gives a domain's record, or ARIN an IPv4 address's network.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -17,6 +17,7 @@ namespace StandIns
     static class WhoisServer
     {
         static readonly IPAddress RegistrarAddress = IPAddress.Parse("127.0.0.2");
+        static readonly IPAddress IanaAddress = IPAddress.Parse("127.0.0.3");
         static List<string[]> records;
 
         public static void Start(string dataFile)
@@ -43,18 +44,18 @@ namespace StandIns
                 NetworkStream stream = client.GetStream();
                 string query = new StreamReader(stream, Encoding.ASCII).ReadLine() ?? "";
                 IPAddress local = ((IPEndPoint)client.Client.LocalEndPoint).Address;
-                byte[] reply = Encoding.ASCII.GetBytes(Answer(query.Trim(), local.Equals(RegistrarAddress)));
+                byte[] reply = Encoding.ASCII.GetBytes(Answer(query.Trim(), local));
                 stream.Write(reply, 0, reply.Length);
             }
         }
 
-        public static string Answer(string query, bool registrar)
+        static string Answer(string query, IPAddress local)
         {
             string name = query.ToLowerInvariant();
             IPAddress address;
-            if (registrar)
+            if (local.Equals(RegistrarAddress))
                 return RegistrarAnswer(name);
-            if (!name.Contains("."))
+            if (local.Equals(IanaAddress))
                 return IanaAnswer(name);
             if (IPAddress.TryParse(name, out address) && address.AddressFamily == AddressFamily.InterNetwork)
                 return NetworkAnswer(address);
