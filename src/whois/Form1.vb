@@ -861,7 +861,7 @@ Public Class Form1
             If Not netStream.CanWrite Then
                 queryTxt = Idioma(2, IdmAct)
             ElseIf Not netStream.CanRead Then
-                queryTxt = Idioma(2, IdmAct)
+                queryTxt = Idioma(3, IdmAct)
             End If
         End If
         client.Close()

@@ -23,9 +23,26 @@ Friend Class Dialogo
         Return Espera
     End Function
 
+    ''' <summary>
+    ''' El día 13, Form1_Load ofrece la actualización desde otro hilo (V6): espera esa oferta y la
+    ''' cierra con No, para que no la tome otra espera ni quede abierta al terminar.
+    ''' </summary>
+    Public Shared Sub CerrarOfertaDelDia13()
+        If Now.Day <> 13 Then Return
+        For Intento As Integer = 1 To 100
+            For Each Ventana As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                If Ventana.InvokeRequired Then
+                    Ventana.Invoke(Sub() Ventana.DialogResult = DialogResult.No)
+                    Return
+                End If
+            Next
+            Threading.Thread.Sleep(50)
+        Next
+    End Sub
+
     Private Sub Reloj_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Reloj.Tick
         For Each Ventana As Form In Application.OpenForms
-            If Ventana.Modal Then
+            If Ventana.Modal And Not Ventana.InvokeRequired Then
                 Reloj.Stop()
                 Visto = True
                 ' El MsgBox de Mono guarda su mensaje en el campo msgbox_text.

@@ -18,6 +18,7 @@ Public Class PruebasForm1
     Private Function Abrir() As Form1
         Dim Forma As Form1 = My.Forms.Form1
         Forma.Show()
+        Dialogo.CerrarOfertaDelDia13()
         Return Forma
     End Function
 

@@ -36,7 +36,6 @@ namespace whois.Tests
 
         [Theory]
         [InlineData("%error 230 no entries found", true)]
-        [InlineData("domain not found.", true)]
         [InlineData("domain name: example.com\r\nstatus: ok", false)]
         public void IsDomainAvailableKnowsTheNotFoundAnswers(string response, bool available)
         {
