@@ -81,9 +81,10 @@ namespace StandIns
         static string RegistryAnswer(string name)
         {
             string[] domain = Find("domain", name);
+            string[] tld = Find("tld", name.Substring(name.LastIndexOf('.') + 1));
             string header = "Whois Server Version 2.0\r\n\r\n";
             if (domain == null)
-                return header + "No match for \"" + name.ToUpperInvariant() + "\".\r\n";
+                return header + string.Format(tld == null ? "No match for \"{0}\"." : tld[3], name.ToUpperInvariant()) + "\r\n";
             return header +
                    "   Domain Name: " + name.ToUpperInvariant() + "\r\n" +
                    "   Registrar: " + domain[2] + "\r\n" +
