@@ -94,7 +94,7 @@ Partial Class Form2
         Me.MinimizeBox = False
         Me.Name = "Form2"
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
