@@ -16,7 +16,7 @@ if ! grep -q "whois stand-ins" /etc/hosts; then
 HOSTS
 fi
 
-dotnet build "$root/whois.slnx" -nologo -v q
+dotnet build "$root/whois.slnx" -nologo -v q >&2
 gcc -shared -fPIC -o "$root/src/whois_cli/bin/Debug/net48/libkernel32.so" "$root/stubs/kernel32.c"
 
 if [ -z "$DISPLAY" ]; then
