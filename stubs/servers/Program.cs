@@ -3,6 +3,7 @@
 // and the whois web service under /whois/ (WhoisWebService.cs).
 using System;
 using System.IO;
+using System.Linq;
 using System.Net;
 using System.Text;
 using System.Threading;
@@ -26,6 +27,17 @@ namespace StandIns
                 HttpListenerContext context = listener.GetContext();
                 ThreadPool.QueueUserWorkItem(_ => Serve(context));
             }
+        }
+
+        /// <summary>
+        /// The records of a data file of the stand-ins: one a line, fields split by "|", without
+        /// blank lines and "#" comments.
+        /// </summary>
+        public static string[][] ReadData(string file)
+        {
+            return File.ReadAllLines(file)
+                .Where(line => line.Length > 0 && !line.StartsWith("#"))
+                .Select(line => line.Split('|')).ToArray();
         }
 
         static void Serve(HttpListenerContext context)

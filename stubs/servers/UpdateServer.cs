@@ -17,9 +17,7 @@ namespace StandIns
 
         public static void Load(string dataFile, string uploads)
         {
-            versions = File.ReadAllLines(dataFile)
-                .Where(line => line.Length > 0 && !line.StartsWith("#"))
-                .Select(line => line.Split('|')).ToArray();
+            versions = Program.ReadData(dataFile);
             uploadFolder = uploads;
         }
 

@@ -4,7 +4,6 @@
 // a TLD label, on 127.0.0.2 a registrar gives a domain's contact details, and on 127.0.0.1 a
 // registry gives a domain's record, or ARIN an IPv4 address's network.
 using System;
-using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Net;
@@ -18,13 +17,11 @@ namespace StandIns
     {
         static readonly IPAddress RegistrarAddress = IPAddress.Parse("127.0.0.2");
         static readonly IPAddress IanaAddress = IPAddress.Parse("127.0.0.3");
-        static List<string[]> records;
+        static string[][] records;
 
         public static void Start(string dataFile)
         {
-            records = File.ReadAllLines(dataFile)
-                .Where(line => line.Length > 0 && !line.StartsWith("#"))
-                .Select(line => line.Split('|')).ToList();
+            records = Program.ReadData(dataFile);
             TcpListener listener = new TcpListener(IPAddress.Any, 43);
             listener.Start();
             new Thread(() =>
