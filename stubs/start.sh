@@ -21,7 +21,9 @@ gcc -shared -fPIC -o "$root/src/whois_cli/bin/Debug/net48/libkernel32.so" "$root
 
 if [ -z "$DISPLAY" ]; then
     export DISPLAY=:99
-    if [ ! -e /tmp/.X11-unix/X99 ]; then
+    # a display is taken only while the Xvfb that locked it lives; a socket left by a dead one is not
+    if ! kill -0 $(cat /tmp/.X99-lock 2> /dev/null) 2> /dev/null; then
+        rm -f /tmp/.X99-lock /tmp/.X11-unix/X99
         Xvfb :99 -screen 0 1280x1024x24 > /dev/null 2>&1 &
         for i in $(seq 50); do [ -e /tmp/.X11-unix/X99 ] && break; sleep 0.2; done
     fi
