@@ -31,9 +31,5 @@ Public Class Form2
         ArchivoS.Close()
         Me.Close()
     End Sub
-
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Me.Close()
-    End Sub
 End Class
 End Namespace
