@@ -7,12 +7,13 @@
 set -e
 root=$(cd "$(dirname "$0")/.." && pwd)
 
-if ! grep -q "whois stand-ins" /etc/hosts; then
+if ! grep -q "whois.nic.uk" /etc/hosts; then
     cat >> /etc/hosts <<'HOSTS'
-# whois stand-ins (stubs/start.sh)
+# whois stand-ins (stubs/start.sh); nothing answers on 127.0.0.4: a whois server that is down
 127.0.0.1 whois.arin.net whois.crsnic.net whois.verisign-grs.com whois.pir.org www.updates.example
 127.0.0.2 whois.registrar.example
 127.0.0.3 whois.iana.org
+127.0.0.4 whois.nic.uk
 HOSTS
 fi
 

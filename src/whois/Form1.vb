@@ -729,8 +729,8 @@ Public Class Form1
     ''' </summary>
     Private Sub procesar()
         Dim query As String = TextBox1.Text
-        ' Assigning -1 to a String stores "-1"; IP queries keep this value as the text searched
-        ' for.
+        ' Assigning -1 to a String stores "-1"; IP queries keep this value, which marks that no
+        ' free-name text is searched for.
         Dim filtro As String = -1
         ' fullWhoisTxt starts as Nothing; the & operator treats Nothing as an empty string.
         Dim whoisQueryTxt, fullWhoisTxt, whoisServer, infoServer, domain, domaintmp As String
@@ -738,14 +738,12 @@ Public Class Form1
         If isIP(query.Trim) = True Then
             whoisServer = "whois.arin.net" ' base whois server for IP addresses
         Else
-            If isDomain(query.Trim) = True Then
-                ' The key is only the text after the last dot, with a dot added in front. For
-                ' "example.co.uk" this gives ".uk" (row 157), so two-label keys such as ".co.uk"
-                ' are never produced here. Letter case is kept, so "EXAMPLE.COM" gives ".COM",
-                ' which is not a key.
-                domaintmp = "." & query.Substring(query.LastIndexOf(".") + 1)
-                ' An ending that is not a key makes whoisTable return Nothing, which CInt turns
-                ' into 0, so row 0's server and text are used.
+            ' The key is only the text after the last dot, with a dot added in front. For
+            ' "example.co.uk" this gives ".uk" (row 157), so two-label keys such as ".co.uk"
+            ' are never produced here. It is lower-cased, so "EXAMPLE.COM" gives ".com".
+            domaintmp = "." & query.Substring(query.LastIndexOf(".") + 1).ToLower()
+            ' A domain whose ending is not a key has no server here, and is answered as wrong input.
+            If isDomain(query.Trim) = True And whoisTable.ContainsKey(domaintmp) Then
                 whoisServer = dato(CInt(whoisTable(domaintmp)), 1)
                 filtro = dato(CInt(whoisTable(domaintmp)), 2)
             Else
@@ -773,10 +771,10 @@ Public Class Form1
             fullWhoisTxt = fullWhoisTxt & whoisQueryTxt
         End If
         ' IndexOf is case-sensitive, so the text in column 2 must match the server's wording and
-        ' letter case. A result of -1 (text absent) and also 0 (text at the very start) both fall
-        ' through to showing the reply. Only a match further in counts as a free domain. In that
-        ' branch TextBox2 keeps the "Querying" line and the reply is not shown.
-        If Not fullWhoisTxt.IndexOf(filtro) <= 0 Then
+        ' letter case. Found anywhere, even at the very start, it means a free domain; IP queries
+        ' (filtro "-1") never do. In that branch TextBox2 keeps the "Querying" line and the reply
+        ' is not shown.
+        If filtro <> "-1" And fullWhoisTxt.IndexOf(filtro) >= 0 Then
             ' Process.Start with an http address opens the default browser; the id parameter is
             ' the language code from message 0.
             If MsgBox(Idioma(4, IdmAct), MsgBoxStyle.YesNo Or MsgBoxStyle.Information, Idioma(5, IdmAct)) = MsgBoxResult.Yes Then Diagnostics.Process.Start("http://www.braratec.example/whois.php?dom=" & TextBox1.Text & "&id=" & Idioma(0, IdmAct))
@@ -827,8 +825,8 @@ Public Class Form1
     ''' <summary>
     ''' Speaks the plain whois protocol on TCP port 43. It sends one query line ending in CR LF,
     ''' then reads the reply until the server closes the connection (Read returns 0). Text is ASCII
-    ''' both ways, so non-ASCII characters in the query or reply become "?". A failed Connect or
-    ''' Read throws out of this method; nothing here catches it.
+    ''' both ways, so non-ASCII characters in the query or reply become "?". When Connect, Write or
+    ''' Read fails, the error's message follows what was read; the connection is closed either way.
     ''' </summary>
     Private Function doWhoisQuery(ByVal domain As String, ByVal server As String) As String
         Dim client As New TcpClient
@@ -841,30 +839,37 @@ Public Class Form1
 
         ' Trim removes the whitespace and trailing CR that GetInfoServer leaves on referral names,
         ' and the leading space in row 69's server.
-        client.Connect(server.Trim(), 43)
-        netStream = client.GetStream
-        If netStream.CanWrite And netStream.CanRead Then
-            domainQuery = asciiEncoder.GetBytes(domain & vbCrLf)
-            netStream.Write(domainQuery, 0, domainQuery.Length)
-            ' ReDim takes an upper bound, so the buffer holds ReceiveBufferSize + 1 bytes; each
-            ' Read fills at most ReceiveBufferSize of them.
-            ReDim readBuffer(client.ReceiveBufferSize)
+        Try
+            client.Connect(server.Trim(), 43)
+            netStream = client.GetStream
+            If netStream.CanWrite And netStream.CanRead Then
+                domainQuery = asciiEncoder.GetBytes(domain & vbCrLf)
+                netStream.Write(domainQuery, 0, domainQuery.Length)
+                ' ReDim takes an upper bound, so the buffer holds ReceiveBufferSize + 1 bytes; each
+                ' Read fills at most ReceiveBufferSize of them.
+                ReDim readBuffer(client.ReceiveBufferSize)
 
-            totalBytes = netStream.Read(readBuffer, 0, client.ReceiveBufferSize)
-            Do Until totalBytes = 0
-                ' Each chunk is decoded on its own and appended; ASCII maps one byte to one
-                ' character, so a chunk boundary never splits a character.
-                queryTxt = queryTxt & asciiEncoder.GetString(readBuffer, 0, totalBytes)
                 totalBytes = netStream.Read(readBuffer, 0, client.ReceiveBufferSize)
-            Loop
-        Else
-            If Not netStream.CanWrite Then
-                queryTxt = Idioma(2, IdmAct)
-            ElseIf Not netStream.CanRead Then
-                queryTxt = Idioma(3, IdmAct)
+                Do Until totalBytes = 0
+                    ' Each chunk is decoded on its own and appended; ASCII maps one byte to one
+                    ' character, so a chunk boundary never splits a character.
+                    queryTxt = queryTxt & asciiEncoder.GetString(readBuffer, 0, totalBytes)
+                    totalBytes = netStream.Read(readBuffer, 0, client.ReceiveBufferSize)
+                Loop
+            Else
+                If Not netStream.CanWrite Then
+                    queryTxt = Idioma(2, IdmAct)
+                ElseIf Not netStream.CanRead Then
+                    queryTxt = Idioma(3, IdmAct)
+                End If
             End If
-        End If
-        client.Close()
+        Catch ex As SocketException
+            queryTxt = queryTxt & ex.Message
+        Catch ex As IOException
+            queryTxt = queryTxt & ex.Message
+        Finally
+            client.Close()
+        End Try
         Return queryTxt
     End Function
 

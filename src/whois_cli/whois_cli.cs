@@ -35,9 +35,9 @@ namespace whois_cli {
             UInt32 mode;
 
             if (hInput != INVALID_HANDLE_VALUE && GetConsoleMode(hInput, out mode)) { 
-                // Only echo is cleared; line input stays on, so Read returns after Enter and the
-                // keys typed are not shown.
-                UInt32 newMode = mode & ~(ENABLE_ECHO_INPUT);
+                // Line input and echo are cleared, so Read returns after any one key, which is
+                // not shown.
+                UInt32 newMode = mode & ~(ENABLE_LINE_INPUT | ENABLE_ECHO_INPUT);
                 // If the mode cannot be set, or input is redirected and has no console mode, the
                 // prompt is skipped and nothing blocks.
                 if (SetConsoleMode(hInput,newMode)) {

@@ -2,7 +2,9 @@
 // port 43 of this machine. It answers from whois.data. Every name resolves to this machine (stubs/
 // start.sh), and the address a query comes to tells the server asked: on 127.0.0.3 IANA answers for
 // a TLD label, on 127.0.0.2 a registrar gives a domain's contact details, and on 127.0.0.1 a
-// registry gives a domain's record, or ARIN an IPv4 address's network.
+// registry gives a domain's record (a free name's answer starts with its not-found text, as the
+// registries' do), or ARIN an IPv4 address's network. Nothing listens on any other loopback address,
+// so a name pointed there (start.sh) is a whois server that is down.
 using System;
 using System.IO;
 using System.Linq;
@@ -22,16 +24,19 @@ namespace StandIns
         public static void Start(string dataFile)
         {
             records = Program.ReadData(dataFile);
-            TcpListener listener = new TcpListener(IPAddress.Any, 43);
-            listener.Start();
-            new Thread(() =>
+            foreach (IPAddress address in new[] { IPAddress.Loopback, RegistrarAddress, IanaAddress })
             {
-                while (true)
+                TcpListener listener = new TcpListener(address, 43);
+                listener.Start();
+                new Thread(() =>
                 {
-                    TcpClient client = listener.AcceptTcpClient();
-                    ThreadPool.QueueUserWorkItem(_ => Serve(client));
-                }
-            }).Start();
+                    while (true)
+                    {
+                        TcpClient client = listener.AcceptTcpClient();
+                        ThreadPool.QueueUserWorkItem(_ => Serve(client));
+                    }
+                }).Start();
+            }
         }
 
         static void Serve(TcpClient client)
@@ -81,7 +86,7 @@ namespace StandIns
             string[] tld = Find("tld", name.Substring(name.LastIndexOf('.') + 1));
             string header = "Whois Server Version 2.0\r\n\r\n";
             if (domain == null)
-                return header + string.Format(tld == null ? "No match for \"{0}\"." : tld[3], name.ToUpperInvariant()) + "\r\n";
+                return string.Format(tld == null ? "No match for \"{0}\"." : tld[3], name.ToUpperInvariant()) + "\r\n";
             return header +
                    "   Domain Name: " + name.ToUpperInvariant() + "\r\n" +
                    "   Registrar: " + domain[2] + "\r\n" +

@@ -54,15 +54,29 @@ Public Class PruebasForm1
         Dim Mensaje = Buscar("203.0.113.7")
         Assert.False(Mensaje.Visto)
         Assert.Contains("NetName:        TEST-NET-3", Principal.TextBox2.Text)
+        ' Un "-1" en la respuesta no la hace pasar por un dominio libre.
+        Mensaje = Buscar("192.0.2.1")
+        Assert.False(Mensaje.Visto)
+        Assert.Contains("NetName:        TEST-NET-1", Principal.TextBox2.Text)
     End Sub
 
     <Fact>
-    Public Sub TextoInvalidoMuestraElMensaje1SinConsultar()
+    Public Sub ServidorCaidoMuestraElError()
+        Dim Mensaje = Buscar("ejemplo.uk")
+        Assert.False(Mensaje.Visto)
+        Assert.Contains("Connection refused", Principal.TextBox2.Text)
+    End Sub
+
+    ''' <summary>Ni dominio ni dirección, o un dominio cuya terminación no está en la tabla.</summary>
+    <Theory>
+    <InlineData("no es un dominio")>
+    <InlineData("ejemplo.dev")>
+    Public Sub TextoInvalidoMuestraElMensaje1SinConsultar(ByVal Consulta As String)
         Principal.TextBox2.Text = "anterior"
-        Dim Mensaje = Buscar("no es un dominio")
+        Dim Mensaje = Buscar(Consulta)
         Assert.Equal(Principal.Idioma(1, 2), Mensaje.Texto)
         Assert.Equal("anterior", Principal.TextBox2.Text)
-        Assert.Equal("no es un dominio".Length, Principal.TextBox1.SelectionLength)
+        Assert.Equal(Consulta.Length, Principal.TextBox1.SelectionLength)
     End Sub
 
     ''' <summary>Abre Form2 con Button2, elige la opción y pulsa Aceptar o Cancelar.</summary>
