@@ -58,7 +58,7 @@ namespace whois_cli {
                 return;
             }
             else {
-                sDomain = args[0].ToString();
+                sDomain = args[0];
             }
 
             try {
@@ -72,7 +72,7 @@ namespace whois_cli {
             catch (Exception e) {
                 // Every failure, including network errors and SOAP faults, prints only its
                 // message, and the process still exits normally.
-                Console.WriteLine(e.Message.ToString());
+                Console.WriteLine(e.Message);
             }
         }
     }
