@@ -733,7 +733,7 @@ Public Class Form1
         ' free-name text is searched for.
         Dim filtro As String = -1
         ' fullWhoisTxt starts as Nothing; the & operator treats Nothing as an empty string.
-        Dim whoisQueryTxt, fullWhoisTxt, whoisServer, infoServer, domain, domaintmp As String
+        Dim whoisQueryTxt, fullWhoisTxt, whoisServer, infoServer, domaintmp As String
 
         If isIP(query.Trim) = True Then
             whoisServer = "whois.arin.net" ' base whois server for IP addresses
@@ -766,8 +766,7 @@ Public Class Form1
         infoServer = GetInfoServer(whoisQueryTxt)
         If infoServer <> "" Then
             whoisQueryTxt = doWhoisQuery(query, infoServer)
-            domain = "[" & infoServer & "]" & vbLf
-            fullWhoisTxt = fullWhoisTxt & domain
+            fullWhoisTxt = fullWhoisTxt & "[" & infoServer & "]" & vbLf
             fullWhoisTxt = fullWhoisTxt & whoisQueryTxt
         End If
         ' IndexOf is case-sensitive, so the text in column 2 must match the server's wording and
